@@ -1,4 +1,4 @@
-Module Module1
+Public Module Module1
     Public wipcon_site As String
     Public engcon_site As String
     Public report_path = "c:\REPORT\"
