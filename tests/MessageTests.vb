@@ -51,6 +51,7 @@ Public Class MessageTests
         Assert.False(Check(AddressOf check_date, "2026121"))
         Assert.False(Check(AddressOf check_date, "20261332"))
         Assert.False(Check(AddressOf check_time, "12-30-45"))
-        Assert.Equal(3, boxes)
+        Assert.False(Check(AddressOf check_time, "12:30-45"))
+        Assert.Equal(4, boxes)
     End Sub
 End Class
