@@ -73,8 +73,8 @@ Public Module Module1
         Return sreturn
     End Function
     Public Sub LoadMessage(ByVal slink As String, ByVal APPID As String, ByVal SYSID As String, ByVal MODULEID As String)
-        Dim I, J As Integer
-        Dim myTable As DataTable = New DataTable
+        Dim I As Integer
+        Dim myTable As DataTable
         Dim db As eip.[Class].DB.oleDB = New eip.[Class].DB.oleDB(slink)
         Dim Sql As String
 
