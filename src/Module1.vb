@@ -25,13 +25,13 @@ Public Module Module1
         Return sHour & ":" & SMINUTE & ":" & sSECOND
     End Function
     Public Function IncSNO(ByVal STSNO) As String
-        Dim Somp As Decimal
+        Dim NewSNO As Decimal
         Dim Str1
-        Somp = CDec(STSNO) + 1
-        Str1 = CStr(Somp)
+        NewSNO = CDec(STSNO) + 1
+        Str1 = CStr(NewSNO)
         ' A value of 9999 wraps to "0001", not "0000", so the serial restarts at one. "0099"
         ' becomes "0100".
-        If Somp = 10000 Then
+        If NewSNO = 10000 Then
             Return "0001"
         Else
             If Len(Str1) = 1 Then
